@@ -1193,6 +1193,9 @@ Public Class frmEdit
         m_nFirstCharOnPage = 0
         Me.ipage = 1
     End Sub
+    Private Sub PrintDocument1_EndPrint(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintEventArgs) Handles PrintDocument1.EndPrint
+        Me.FormatRangeDone()
+    End Sub
     Private Sub PrintDocument1_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
         Dim Bigfont As New Font("Microsoft Sans Serif", 10)
         Dim myPen As New Pen(Color.Blue, 2)
@@ -1279,9 +1282,9 @@ Public Class frmEdit
     End Function
 
     ' constants to change font options 
-    Private SCF_SELECTION As Integer
-    Private SCF_WORD As Integer
-    Private SCF_ALL As Integer
+    Private SCF_SELECTION As Integer = &H1
+    Private SCF_WORD As Integer = &H2
+    Private SCF_ALL As Integer = &H4
 
     ''' <summary>
     ''' Mask bits select which CHARFORMAT fields are read; the CFE bits below give the value of the

@@ -27,6 +27,17 @@ Public Module Outils
         dialogue.Close()
     End Sub
 
+    ''' <summary>
+    ''' Réponse qui clique le bouton du dialogue portant ce texte.
+    ''' </summary>
+    Public Function Cliquer(ByVal texte As String) As Action(Of Form)
+        Return Sub(dialogue) Boutons(dialogue).First(Function(b) b.Text = texte).PerformClick()
+    End Function
+
+    Private Function Boutons(ByVal parent As Control) As IEnumerable(Of Button)
+        Return parent.Controls.OfType(Of Button).Concat(parent.Controls.Cast(Of Control).SelectMany(AddressOf Boutons))
+    End Function
+
     Public Function NouveauFrmEdit() As frmEdit
         Dim formulaire As New frmEdit
         formulaire.Show()

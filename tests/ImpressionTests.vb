@@ -1,0 +1,61 @@
+Imports System.Reflection
+Imports System.Text.RegularExpressions
+
+Public Class ImpressionTests
+
+    <Fact>
+    Public Sub Apercu_numerote_ses_pages_a_partir_de_1_a_chaque_fois()
+        Using formulaire As frmEdit = NouveauFrmEdit()
+            formulaire.RichTextBox1.Text = New String("x"c, 10000)
+            Dim ipage As FieldInfo = GetType(frmEdit).GetField("ipage", BindingFlags.NonPublic Or BindingFlags.Instance)
+            Dim numeros As New List(Of Integer)
+            Dim fini As Boolean
+            AddHandler formulaire.PrintDocument1.QueryPageSettings, Sub() numeros.Add(CInt(ipage.GetValue(formulaire)))
+            AddHandler formulaire.PrintDocument1.EndPrint, Sub() fini = True
+            Dim attendre As Action(Of Form) =
+                Sub(apercu)
+                    Do Until fini
+                        Application.DoEvents()
+                    Loop
+                    apercu.Close()
+                End Sub
+
+            Repondre(attendre)
+            formulaire.apercu_avant_impression()
+            Dim premier As Integer() = numeros.ToArray()
+            Assert.True(premier.Length > 1)
+            Assert.Equal(Enumerable.Range(1, premier.Length), premier)
+
+            numeros.Clear()
+            fini = False
+            Repondre(attendre)
+            formulaire.apercu_avant_impression()
+            Assert.Equal(premier, numeros)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Imprimer_envoie_les_pages_a_l_imprimante()
+        Using formulaire As frmEdit = NouveauFrmEdit()
+            formulaire.RichTextBox1.Text = New String("x"c, 10000)
+            Dim pages As Integer
+            AddHandler formulaire.PrintDocument1.PrintPage, Sub() pages += 1
+            Dim dossier As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
+            Directory.CreateDirectory(dossier)
+            Dim avant As String() = Directory.GetFiles(dossier, "*.pdf")
+
+            Repondre(Cliquer("OK"))
+            formulaire.imprimer()
+
+            Dim pdf As String = ""
+            Dim limite As Date = Date.Now.AddSeconds(60)
+            Do Until pdf.TrimEnd().EndsWith("%%EOF") OrElse Date.Now > limite
+                Threading.Thread.Sleep(500)
+                pdf = String.Concat(Directory.GetFiles(dossier, "*.pdf").Except(avant).Select(AddressOf File.ReadAllText))
+            Loop
+            Assert.Equal(pages, Regex.Matches(pdf, "/Type\s*/Page\b").Count)
+            Assert.True(pages > 1)
+        End Using
+    End Sub
+
+End Class
