@@ -117,6 +117,9 @@ Public Class frmEdit
 #End Region
 
 #Region "Evènements BarreOutils"
+    Private Sub NouveauToolStripButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles NouveauToolStripButton.Click
+        nouveau()
+    End Sub
     Private Sub OuvrirToolStripButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles OuvrirToolStripButton.Click
         ouvrir()
     End Sub
@@ -197,11 +200,8 @@ Public Class frmEdit
     End Sub
     Private Sub cboTaille_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboTaille.TextChanged
         Try
-            ' An empty or non-numeric size is not applied; the undo is sent to the editor, not to
-            ' the combo.
+            ' An empty or non-numeric size is not applied.
             If Me.cboTaille.Text = "" Or Not IsNumeric(cboTaille.Text) Then
-                'annuler le dernier undo puisque on affichera pas le sigle ?
-                Me.RichTextBox1.Undo()
             Else
                 'récupérer paramètres
                 Me.recuperer_style_selection()
@@ -382,6 +382,12 @@ Public Class frmEdit
             Throw ex
         End Try
     End Sub
+    Public Sub nouveau()
+        Me.RichTextBox1.Clear()
+        Me.schemin_fichier = ""
+        Me.document_modifie = False
+        Me.Text = "Note de calcul"
+    End Sub
     ''' <summary>
     ''' The filter offers .doc and all files, but only .txt and .rtf are loaded; any other extension
     ''' shows the unsupported-format message.
@@ -551,6 +557,7 @@ Public Class frmEdit
         End Try
     End Sub
     Public Sub quitter()
+        RaiseEvent ExitApplication(Me, EventArgs.Empty)
         Me.Dispose()
         Me.Finalize()
     End Sub
