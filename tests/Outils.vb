@@ -31,11 +31,52 @@ Public Module Outils
     ''' Réponse qui clique le bouton du dialogue portant ce texte.
     ''' </summary>
     Public Function Cliquer(ByVal texte As String) As Action(Of Form)
-        Return Sub(dialogue) Boutons(dialogue).First(Function(b) b.Text = texte).PerformClick()
+        Return Sub(dialogue) Controles(dialogue).OfType(Of Button).First(Function(b) b.Text = texte).PerformClick()
     End Function
 
-    Private Function Boutons(ByVal parent As Control) As IEnumerable(Of Button)
-        Return parent.Controls.OfType(Of Button).Concat(parent.Controls.Cast(Of Control).SelectMany(AddressOf Boutons))
+    ''' <summary>
+    ''' Réponse d'un dialogue de fichier : le nom dans la zone « File name: », puis ce bouton.
+    ''' </summary>
+    Public Function Fichier(ByVal chemin As String, ByVal bouton As String) As Action(Of Form)
+        Return Sub(dialogue)
+                   Controles(dialogue).Where(Function(c) c.GetType() Is GetType(ComboBox)).ElementAt(1).Text = chemin
+                   Cliquer(bouton)(dialogue)
+               End Sub
+    End Function
+
+    ''' <summary>
+    ''' Réponse qui choisit ces éléments dans les listes du dialogue, coche les cases de ces noms,
+    ''' puis clique OK.
+    ''' </summary>
+    Public Function Choisir(ByVal ParamArray elements() As String) As Action(Of Form)
+        Return Sub(dialogue)
+                   For Each liste As Object In Controles(dialogue).OfType(Of ListControl)
+                       Dim textes As List(Of String) = CType(liste.Items, IEnumerable).Cast(Of Object).Select(Function(o) o.ToString()).ToList()
+                       For Each element As String In elements.Intersect(textes)
+                           liste.SelectedIndex = textes.IndexOf(element)
+                       Next
+                   Next
+                   For Each caseACocher As CheckBox In Controles(dialogue).OfType(Of CheckBox).Where(Function(c) elements.Contains(c.Text))
+                       caseACocher.Checked = True
+                   Next
+                   Cliquer("OK")(dialogue)
+               End Sub
+    End Function
+
+    ''' <summary>
+    ''' Réponse du dialogue de couleur : un clic sur la case de cette couleur, puis OK.
+    ''' </summary>
+    Public Function ChoisirCouleur(ByVal couleur As Color) As Action(Of Form)
+        Return Sub(dialogue)
+                   Dim cases As IEnumerable(Of Object) = Controles(dialogue).Where(Function(c) c.GetType().Name = "SmallColorControl")
+                   Dim choisie As Control = cases.First(Function(c) c.InternalColor.ToArgb() = couleur.ToArgb())
+                   GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(choisie, {EventArgs.Empty})
+                   Cliquer("OK")(dialogue)
+               End Sub
+    End Function
+
+    Private Function Controles(ByVal parent As Control) As IEnumerable(Of Control)
+        Return parent.Controls.Cast(Of Control).SelectMany(Function(c) {c}.Concat(Controles(c)))
     End Function
 
     Public Function NouveauFrmEdit() As frmEdit
