@@ -714,6 +714,9 @@ Public Class frmEdit
     Public Sub gras()
         'gérer style sélectionné
         Try
+            ' Sous Mono, une sélection qui part du premier caractère lit et écrit le format d'un
+            ' bloc vide à cet endroit tant qu'elle n'est pas refaite.
+            Me.RichTextBox1.Select(Me.RichTextBox1.SelectionStart, Me.RichTextBox1.SelectionLength)
 
             ' recupérer parametres
             Me.recuperer_style_selection()
@@ -728,6 +731,7 @@ Public Class frmEdit
     End Sub
     Public Sub italic()
         Try
+            Me.RichTextBox1.Select(Me.RichTextBox1.SelectionStart, Me.RichTextBox1.SelectionLength)
 
             'récupérer parametres
             Me.recuperer_style_selection()
@@ -743,6 +747,7 @@ Public Class frmEdit
     End Sub
     Public Sub souligner()
         Try
+            Me.RichTextBox1.Select(Me.RichTextBox1.SelectionStart, Me.RichTextBox1.SelectionLength)
             'récupérer parametres
             Me.recuperer_style_selection()
             ' definir la nouveel propriété
@@ -756,6 +761,7 @@ Public Class frmEdit
     End Sub
     Public Sub barrer()
         Try
+            Me.RichTextBox1.Select(Me.RichTextBox1.SelectionStart, Me.RichTextBox1.SelectionLength)
             'récupérer parametres
             Me.recuperer_style_selection()
             ' definir la nouveel propriété
@@ -805,6 +811,9 @@ Public Class frmEdit
                 .MinSize = 8
 
                 If .ShowDialog = Windows.Forms.DialogResult.OK Then
+                    ' Sous Mono, après un dialogue, la police et les couleurs iraient à un bloc
+                    ' vide au début de la sélection tant qu'elle n'est pas refaite.
+                    Me.RichTextBox1.Select(Me.RichTextBox1.SelectionStart, Me.RichTextBox1.SelectionLength)
 
                     ' Only an OK result changes oStyle_selection; the caller then applies it to
                     ' the selection.
@@ -857,6 +866,7 @@ Public Class frmEdit
 
 
                 If .ShowDialog() = Windows.Forms.DialogResult.OK Then
+                    Me.RichTextBox1.Select(Me.RichTextBox1.SelectionStart, Me.RichTextBox1.SelectionLength)
                     oStyle_selection.couleur = .Color
                     ' The custom colours edited in the dialog are kept for the next time it opens.
                     strCustomColors = .CustomColors
@@ -901,6 +911,7 @@ Public Class frmEdit
 
 
                 If .ShowDialog() = Windows.Forms.DialogResult.OK Then
+                    Me.RichTextBox1.Select(Me.RichTextBox1.SelectionStart, Me.RichTextBox1.SelectionLength)
                     oStyle_selection.couleur_fond = .Color
                     strCustomColors = .CustomColors
                 End If
@@ -995,9 +1006,13 @@ Public Class frmEdit
     ''' </summary>
     Public Sub apercu_avant_impression()
         Dim PPDlg As New PrintPreviewDialog
+        ' Sous Mono, l'aperçu laisse son propre contrôleur sur PrintDocument1, et Imprimer ne
+        ' ferait plus qu'un autre aperçu.
+        Dim oControleur As System.Drawing.Printing.PrintController = Me.PrintDocument1.PrintController
         PPDlg.WindowState = FormWindowState.Maximized
         PPDlg.Document = Me.PrintDocument1
         PPDlg.ShowDialog()
+        Me.PrintDocument1.PrintController = oControleur
     End Sub
     Public Sub imprimer()
         PrintDialog1.Document = Me.PrintDocument1
