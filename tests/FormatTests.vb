@@ -9,7 +9,8 @@ Public Class FormatTests
     <Fact>
     Public Sub Police_applique_le_choix_du_dialogue_et_annuler_ne_change_rien()
         Using formulaire As frmEdit = NouveauFrmEdit()
-            Dim texte As RichTextBox = SelectionPreparee(formulaire)
+            Dim texte As RichTextBox = formulaire.RichTextBox1
+            Saisir(formulaire, "un texte", "shift+Left", "shift+Left", "shift+Left", "shift+Left", "shift+Left")
             Repondre(Choisir("DejaVu Serif", "14", "Bold Italic", "Underlined", "Strikethrough", "Red"))
             formulaire.PoliceToolStripMenuItem.PerformClick()
             Dim police As Font = texte.SelectionFont
@@ -28,7 +29,8 @@ Public Class FormatTests
     <Fact>
     Public Sub Gras_italique_souligne_barre_basculent_sur_la_selection()
         Using formulaire As frmEdit = NouveauFrmEdit()
-            Dim texte As RichTextBox = SelectionPreparee(formulaire)
+            Dim texte As RichTextBox = formulaire.RichTextBox1
+            Saisir(formulaire, "un texte", "ctrl+a")
             Dim boutons As ToolStripButton() = {formulaire.GrasStripButton, formulaire.ItalicStripButton, formulaire.soulignerStripButton, formulaire.barrerStripButton}
             Dim styles As FontStyle() = {FontStyle.Bold, FontStyle.Italic, FontStyle.Underline, FontStyle.Strikeout}
             For i As Integer = 0 To 3

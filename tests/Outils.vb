@@ -79,6 +79,27 @@ Public Module Outils
         Return parent.Controls.Cast(Of Control).SelectMany(Function(c) {c}.Concat(Controles(c)))
     End Function
 
+    ''' <summary>
+    ''' Tape ce texte puis ces touches au clavier de l'écran (xdotool), le RichTextBox ayant le
+    ''' focus, comme le fait l'utilisateur.
+    ''' </summary>
+    Public Sub Saisir(ByVal formulaire As frmEdit, ByVal texte As String, ByVal ParamArray touches() As String)
+        formulaire.RichTextBox1.Focus()
+        Xdotool("windowfocus --sync " & formulaire.Handle.ToInt64())
+        Xdotool("type """ & texte & """")
+        Xdotool("key " & String.Join(" ", touches))
+    End Sub
+
+    Private Sub Xdotool(ByVal arguments As String)
+        Dim commande As Process = Process.Start(New ProcessStartInfo("xdotool", arguments) With {.UseShellExecute = False})
+        ' Les événements X que la commande a produits arrivent à Mono après sa fin.
+        Dim limite As Date = Date.Now.AddMilliseconds(400)
+        Do Until commande.HasExited AndAlso Date.Now > limite
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        Loop
+    End Sub
+
     Public Function NouveauFrmEdit() As frmEdit
         Dim formulaire As New frmEdit
         formulaire.Show()
