@@ -206,7 +206,7 @@ Public Class frmEdit
                 'récupérer paramètres
                 Me.recuperer_style_selection()
                 ' definir la nouvelle taille
-                Me.oStyle_selection.taille = CInt(Me.cboTaille.Text)
+                Me.oStyle_selection.taille = CSng(Me.cboTaille.Text)
                 ' recreer la nouvelle police
                 Me.recreer_style_selection()
                 'mise à jour des barres d'outils
@@ -650,7 +650,7 @@ Public Class frmEdit
 
             ' Sizes not in the list, such as 10.5, find no item and are written straight into the
             ' text box instead.
-            Dim idxtaille As Integer = Me.cboTaille.FindString(Me.sTailleselectionnee.ToString)
+            Dim idxtaille As Integer = Me.cboTaille.FindStringExact(Me.sTailleselectionnee.ToString)
 
             If idxtaille <> -1 Then
                 Me.cboTaille.SelectedIndex = idxtaille
@@ -997,6 +997,7 @@ Public Class frmEdit
                 RichTextBox1.Paste(DataFormats.GetFormat(DataFormats.Bitmap))
             End If
         Catch ex As Exception
+            MsgBox((ex.Message + ex.StackTrace), MsgBoxStyle.Exclamation, Me.Text)
         End Try
 
     End Sub
@@ -1013,13 +1014,18 @@ Public Class frmEdit
         PPDlg.Document = Me.PrintDocument1
         PPDlg.ShowDialog()
         Me.PrintDocument1.PrintController = oControleur
+        PPDlg.Dispose()
     End Sub
     Public Sub imprimer()
+        ' Sous Mono, le dialogue d'impression laisse son contrôleur sur PrintDocument1, et l'aperçu
+        ' suivant imprimerait au lieu de montrer les pages.
+        Dim oControleur As System.Drawing.Printing.PrintController = Me.PrintDocument1.PrintController
         PrintDialog1.Document = Me.PrintDocument1
         If PrintDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             ' Print raises BeginPrint first, which resets the character and page counters.
             Me.PrintDocument1.Print()
         End If
+        Me.PrintDocument1.PrintController = oControleur
 
     End Sub
     Public Function FormatRange(ByVal measureOnly As Boolean, _
@@ -1127,7 +1133,8 @@ Public Class frmEdit
 
         ' Send the CHARFORMAT data to the control 
         Dim res As Integer = SendMessage(RichTextBox1.Handle, EM_SETCHARFORMAT, SCF_SELECTION, lparam)
-        If res = 0 Then
+        Runtime.InteropServices.Marshal.FreeCoTaskMem(lparam)
+        If res <> 0 Then
             Return True
         End If
         Return False
@@ -1150,7 +1157,8 @@ Public Class frmEdit
 
         ' Send the CHARFORMAT data to the control 
         Dim res As Integer = SendMessage(RichTextBox1.Handle, EM_SETCHARFORMAT, SCF_SELECTION, lparam)
-        If res = 0 Then
+        Runtime.InteropServices.Marshal.FreeCoTaskMem(lparam)
+        If res <> 0 Then
             Return True
         End If
 
@@ -1203,7 +1211,8 @@ Public Class frmEdit
 
         ' Send the CHARFORMAT structure to the control to set its properties
         Dim res As Integer = SendMessage(Me.RichTextBox1.Handle, EM_SETCHARFORMAT, SCF_SELECTION, lparam)
-        If res = 0 Then
+        Runtime.InteropServices.Marshal.FreeCoTaskMem(lparam)
+        If res <> 0 Then
             Return True
         End If
 
@@ -1242,6 +1251,8 @@ Public Class frmEdit
         Else
             e.HasMorePages = False
         End If
+        Bigfont.Dispose()
+        myPen.Dispose()
     End Sub
 
 #Region "structures"

@@ -65,6 +65,8 @@ Public Class FormatTests
             texte.Select(3, 5)
             formulaire.cboTaille.SelectedIndex = formulaire.cboTaille.Items.IndexOf("14")
             Assert.Equal(14, texte.SelectionFont.Size)
+            formulaire.cboTaille.Text = "2"
+            Assert.Equal("2", formulaire.cboTaille.Text)
             formulaire.cboTaille.Text = "20"
             Assert.Equal(20, texte.SelectionFont.Size)
 
@@ -127,6 +129,9 @@ Public Class FormatTests
             texte.Select(5, 0)
             Assert.True(formulaire.GrasStripButton.Checked)
             Assert.Equal("14", formulaire.cboTaille.Text)
+
+            Saisir(formulaire, "", "Home", "shift+Right")
+            Assert.Equal(texte.Font.Size, texte.SelectionFont.Size)
         End Using
     End Sub
 

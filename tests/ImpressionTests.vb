@@ -39,7 +39,7 @@ Public Class ImpressionTests
     End Sub
 
     <Fact>
-    Public Sub Imprimer_apres_un_apercu_envoie_les_pages_a_l_imprimante()
+    Public Sub Imprimer_entre_deux_apercus_envoie_les_pages_a_l_imprimante()
         Using formulaire As frmEdit = NouveauFrmEdit()
             formulaire.RichTextBox1.Text = New String("x"c, 10000)
             Repondre(FermerApercuFini(formulaire))
@@ -61,6 +61,13 @@ Public Class ImpressionTests
             Loop
             Assert.Equal(pages, Regex.Matches(pdf, "/Type\s*/Page\b").Count)
             Assert.True(pages > 1)
+
+            Dim apercus As New List(Of Boolean)
+            AddHandler formulaire.PrintDocument1.PrintPage, Sub() apercus.Add(formulaire.PrintDocument1.PrintController.IsPreview)
+            Repondre(FermerApercuFini(formulaire))
+            formulaire.apercu_avant_impression()
+            Assert.NotEmpty(apercus)
+            Assert.DoesNotContain(False, apercus)
         End Using
     End Sub
 
