@@ -179,7 +179,7 @@ Public Class frmEdit
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub couleurfondStripButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles couleurfondStripButton.Click
+    Private Sub policeStripButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles policeStripButton.Click
         police()
     End Sub
     Private Sub cboTaille_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboTaille.SelectedIndexChanged

@@ -13,7 +13,7 @@ Public Class DemarrageTests
                 texte = ofrmEdit.RichTextBox1.Text
                 ofrmEdit.RichTextBox1.Select(3, 4)
                 gras = ofrmEdit.RichTextBox1.SelectionFont.Bold
-                cboTaille_a_droite = ofrmEdit.cboTaille.Bounds.Left >= ofrmEdit.couleurfondStripButton.Bounds.Right
+                cboTaille_a_droite = ofrmEdit.cboTaille.Bounds.Left >= ofrmEdit.policeStripButton.Bounds.Right
                 ofrmEdit.Close()
             End Sub
         minuterie.Start()

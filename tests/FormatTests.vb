@@ -20,7 +20,7 @@ Public Class FormatTests
             Assert.Equal(Color.Red.ToArgb(), texte.SelectionColor.ToArgb())
 
             Repondre(Cliquer("Cancel"))
-            formulaire.couleurfondStripButton.PerformClick()
+            formulaire.policeStripButton.PerformClick()
             Assert.Equal(police, texte.SelectionFont)
             Assert.Equal(Color.Red.ToArgb(), texte.SelectionColor.ToArgb())
         End Using
