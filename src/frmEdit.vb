@@ -851,13 +851,13 @@ Public Class frmEdit
         Dim cdlg As New ColorDialog
         ' Static keeps the user's custom colours between calls on this form; text and background
         ' each keep their own set.
-        Static strCustomColors As Integer() = New Integer() _
+        Static couleurs_personnalisees As Integer() = New Integer() _
           {RGB(255, 0, 0), RGB(0, 255, 0), RGB(0, 0, 255)}
         Try
             With cdlg
 
                 .Color = cdlg.Color
-                .CustomColors = strCustomColors
+                .CustomColors = couleurs_personnalisees
                 .AllowFullOpen = True
                 .AnyColor = True
                 .FullOpen = True
@@ -869,7 +869,7 @@ Public Class frmEdit
                     Me.RichTextBox1.Select(Me.RichTextBox1.SelectionStart, Me.RichTextBox1.SelectionLength)
                     oStyle_selection.couleur = .Color
                     ' The custom colours edited in the dialog are kept for the next time it opens.
-                    strCustomColors = .CustomColors
+                    couleurs_personnalisees = .CustomColors
                 End If
 
                 cdlg.Reset()
@@ -896,13 +896,13 @@ Public Class frmEdit
         ' configuration du dialogue
         Dim cdlg As New ColorDialog
         ' Separate from the text colour set, so each dialog remembers its own custom colours.
-        Static strCustomColors As Integer() = New Integer() _
+        Static couleurs_personnalisees As Integer() = New Integer() _
           {RGB(255, 0, 0), RGB(0, 255, 0), RGB(0, 0, 255)}
         Try
             With cdlg
 
                 .Color = cdlg.Color
-                .CustomColors = strCustomColors
+                .CustomColors = couleurs_personnalisees
                 .AllowFullOpen = True
                 .AnyColor = True
                 .FullOpen = True
@@ -913,7 +913,7 @@ Public Class frmEdit
                 If .ShowDialog() = Windows.Forms.DialogResult.OK Then
                     Me.RichTextBox1.Select(Me.RichTextBox1.SelectionStart, Me.RichTextBox1.SelectionLength)
                     oStyle_selection.couleur_fond = .Color
-                    strCustomColors = .CustomColors
+                    couleurs_personnalisees = .CustomColors
                 End If
 
                 cdlg.Reset()
@@ -1233,15 +1233,15 @@ Public Class frmEdit
         Dim PageWidth As Integer = Me.PrintDocument1.PrinterSettings.DefaultPageSettings.PaperSize.Width
         Dim PageHeight As Integer = Me.PrintDocument1.PrinterSettings.DefaultPageSettings.PaperSize.Height
         Dim PrintA4 As System.Drawing.Printing.PageSettings = Me.PrintDocument1.DefaultPageSettings
-        Dim PrintableHeight As Integer = PrintA4.PaperSize.Width - PrintA4.Margins.Left - PrintA4.Margins.Right
-        Dim PrintableWidth As Integer = PrintA4.PaperSize.Height - PrintA4.Margins.Top
+        Dim PrintableWidth As Integer = PrintA4.PaperSize.Width - PrintA4.Margins.Left - PrintA4.Margins.Right
+        Dim PrintableHeight As Integer = PrintA4.PaperSize.Height - PrintA4.Margins.Top
 
         ' FormatRange renders as much as fits on this page and returns the index of the first
         ' character left over; that index is where the next page starts.
         m_nFirstCharOnPage = Me.FormatRange(False, e, m_nFirstCharOnPage, Me.RichTextBox1.Text.Length)
         ' The page number is drawn only after FormatRange has released the device context it took
         ' from e.Graphics, so drawing through Graphics is allowed again here.
-        e.Graphics.DrawString("page: " + CStr(Me.ipage), Bigfont, Brushes.Black, PrintableHeight + 90, PrintableWidth + 50)
+        e.Graphics.DrawString("page: " + CStr(Me.ipage), Bigfont, Brushes.Black, PrintableWidth + 90, PrintableHeight + 50)
         ' More pages are requested only while characters remain, and ipage advances only then, so
         ' the next page gets the next number.
         If m_nFirstCharOnPage < Me.RichTextBox1.Text.Length Then
