@@ -46,8 +46,6 @@ Public Class frmEdit
     ''' </summary>
     Public Sub Affichage_frmEdit(ByVal fichier As String)
 
-        Dim strDir As String
-        strDir = My.Application.Info.DirectoryPath
         Try
 
             RichTextBox1.LoadFile(fichier, RichTextBoxStreamType.RichText)
@@ -497,7 +495,6 @@ Public Class frmEdit
     End Sub
     Public Sub enregistrer_sous()
         Dim SDlg As New SaveFileDialog
-        Dim strDocTitre As String = ""
         Try
             With SDlg
                 ' With AddExtension, a name typed without an extension gets the one of the chosen
@@ -615,8 +612,7 @@ Public Class frmEdit
 
             ' Throws when the family does not offer the requested style; the Catch then leaves the
             ' selection's font and colours as they were.
-            Dim themaFont As System.Drawing.Font = New Font(Me.oStyle_selection.police, Me.oStyle_selection.taille, styleSelectionne)
-            Me.RichTextBox1.SelectionFont = themaFont
+            Me.RichTextBox1.SelectionFont = New Font(Me.oStyle_selection.police, Me.oStyle_selection.taille, styleSelectionne)
             Me.RichTextBox1.SelectionBackColor = Me.oStyle_selection.couleur_fond
             Me.RichTextBox1.SelectionColor = Me.oStyle_selection.couleur
         Catch ex As Exception
@@ -1115,7 +1111,6 @@ Public Class frmEdit
 
 
         Dim cf As STRUCT_CHAR_FORMAT = New STRUCT_CHAR_FORMAT
-        cf = New STRUCT_CHAR_FORMAT
         ' cbSize must hold the marshalled size of the struct, which the control uses to tell which
         ' CHARFORMAT layout it was given.
         cf.cbSize = Runtime.InteropServices.Marshal.SizeOf(cf)
@@ -1198,7 +1193,6 @@ Public Class frmEdit
 
 
         Dim cf As STRUCT_CHAR_FORMAT = New STRUCT_CHAR_FORMAT
-        cf = New STRUCT_CHAR_FORMAT
         cf.cbSize = Runtime.InteropServices.Marshal.SizeOf(cf)
         cf.dwMask = Convert.ToUInt32(mask)
         cf.dwEffects = Convert.ToUInt32(effect)
@@ -1229,9 +1223,6 @@ Public Class frmEdit
     End Sub
     Private Sub PrintDocument1_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
         Dim Bigfont As New Font("Microsoft Sans Serif", 10)
-        Dim myPen As New Pen(Color.Blue, 2)
-        Dim PageWidth As Integer = Me.PrintDocument1.PrinterSettings.DefaultPageSettings.PaperSize.Width
-        Dim PageHeight As Integer = Me.PrintDocument1.PrinterSettings.DefaultPageSettings.PaperSize.Height
         Dim PrintA4 As System.Drawing.Printing.PageSettings = Me.PrintDocument1.DefaultPageSettings
         Dim PrintableWidth As Integer = PrintA4.PaperSize.Width - PrintA4.Margins.Left - PrintA4.Margins.Right
         Dim PrintableHeight As Integer = PrintA4.PaperSize.Height - PrintA4.Margins.Top
@@ -1252,7 +1243,6 @@ Public Class frmEdit
             e.HasMorePages = False
         End If
         Bigfont.Dispose()
-        myPen.Dispose()
     End Sub
 
 #Region "structures"
