@@ -600,15 +600,12 @@ Public Class frmEdit
     Public Sub recreer_style_selection()
 
         Try
-            ' FontStyle starts at Regular (0); Bold, Italic, Underline and Strikeout are the flags
-            ' 1, 2, 4 and 8, and each is added at most once, so the sum equals the Or of the
-            ' flags: bold and underline give 1 + 4 = 5.
             Dim styleSelectionne As FontStyle
             'récrée l'objet font en cours de modification
             If Me.oStyle_selection.gras = True Then styleSelectionne = FontStyle.Bold
-            If Me.oStyle_selection.italic = True Then styleSelectionne = styleSelectionne + 2
-            If Me.oStyle_selection.souligne = True Then styleSelectionne = styleSelectionne + 4
-            If Me.oStyle_selection.barre = True Then styleSelectionne = styleSelectionne + 8
+            If Me.oStyle_selection.italic = True Then styleSelectionne = styleSelectionne Or FontStyle.Italic
+            If Me.oStyle_selection.souligne = True Then styleSelectionne = styleSelectionne Or FontStyle.Underline
+            If Me.oStyle_selection.barre = True Then styleSelectionne = styleSelectionne Or FontStyle.Strikeout
 
             ' Throws when the family does not offer the requested style; the Catch then leaves the
             ' selection's font and colours as they were.
@@ -1103,7 +1100,7 @@ Public Class frmEdit
     ''' </summary>
     Public Sub FormatRangeDone()
         Dim lparam As New IntPtr(0)
-        Me.SendMessage(Me.RichTextBox1.Handle, EM_FORMATRANGE, _
+        SendMessage(Me.RichTextBox1.Handle, EM_FORMATRANGE, _
                                    0, lparam)
     End Sub
 
@@ -1338,8 +1335,8 @@ Public Class frmEdit
     Private Const CFE_AUTOCOLOR As Long = &H40000000
 
     'API constants 
-    Private Const EM_GETCHARFORMAT As Integer = &H400 + 58
-    Private Const EM_SETCHARFORMAT As Integer = &H400 + 68
+    Private Const EM_GETCHARFORMAT As Integer = WM_USER + 58
+    Private Const EM_SETCHARFORMAT As Integer = WM_USER + 68
     Private Const WM_USER As Integer = &H400
     ''' <summary>
     ''' Message used both to measure or render a range and, with a null lParam, to free the
