@@ -1,6 +1,3 @@
-Imports System.Reflection
-Imports System.Text.RegularExpressions
-
 Public Class ImpressionTests
 
     ''' <summary>

@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 Public Module Outils
 
     ''' <summary>
